@@ -34,7 +34,7 @@ Public Class CtrlCounter
     End Sub
 
     'This function does an arithmetic operation who allows to display in the form '00:00:00'
-    Private Function LabelTimeStringFormat(ByVal SECONDES As Double)
+    Friend Shared Function LabelTimeStringFormat(ByVal SECONDES As Double)
         Dim hours As Double
         Dim minutes As Double
 
@@ -291,9 +291,10 @@ Public Class CtrlCounter
     End Sub
 
     Private Sub msgBtnReset_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles msgBtnReset.Click
-        ' The reset button is passed as sender, which makes the stop path skip saving.
-        Btn_StartStop_Click(sender, e)
+        ' The panel goes first: under Mono, removing it after the stop path has moved the focus
+        ' throws. The reset button is passed as sender, which makes the stop path skip saving.
         Me.Controls.Remove(msgPanel)
+        Btn_StartStop_Click(sender, e)
     End Sub
 
     Private Sub msgBtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles msgBtnCancel.Click

@@ -1,0 +1,3 @@
+Public Class ClassTrialSettings
+    Public camo As String
+End Class
