@@ -289,7 +289,7 @@ Public Class Form_settings
                             Dim fileLastWriteTime As DateTime = fileProjects.LastWriteTime
 
 
-                            My.Computer.FileSystem.CopyFile(fileProjects.FullName, _
+                            FileIO.FileSystem.CopyFile(fileProjects.FullName, _
                                                             sProjectsFolderTempo & fileProjects.Name, _
                                                             FileIO.UIOption.AllDialogs, _
                                                             FileIO.UICancelOption.DoNothing)

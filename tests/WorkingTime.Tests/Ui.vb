@@ -108,4 +108,18 @@ Module Ui
     Function ColourOf(ByVal image As Object) As Integer
         Return CType(image, Bitmap).GetPixel(0, 0).ToArgb()
     End Function
+
+    ''' <summary>
+    ''' A private member of the program's forms, as a person reaches it with the mouse or the keyboard.
+    ''' </summary>
+    Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+        Dim prop As PropertyInfo = target.GetType().GetProperty(name, flags)
+        If prop IsNot Nothing Then Return prop.GetValue(target)
+        Return target.GetType().GetField(name, flags).GetValue(target)
+    End Function
+
+    Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
+    End Function
 End Module
