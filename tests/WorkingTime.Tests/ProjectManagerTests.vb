@@ -9,11 +9,6 @@ Public Class ProjectManagerTests
         End Get
     End Property
 
-    Private Shared Sub SelectRow(ByVal project As String)
-        Grid.ClearSelection()
-        RowOf(project).Selected = True
-    End Sub
-
     <Fact>
     Public Sub Start_ListsEveryProjectWithItsTotals()
         Run(Sub()

@@ -76,6 +76,21 @@ Module Ui
         Return Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(4).Value) = project)
     End Function
 
+    Sub SelectRow(ByVal project As String)
+        Grid.ClearSelection()
+        RowOf(project).Selected = True
+    End Sub
+
+    ''' <summary>
+    ''' Selects the project and opens its counter from the main window's tool bar.
+    ''' </summary>
+    Function OpenCounter(ByVal project As String) As WorkingTime.CtrlCounter
+        SelectRow(project)
+        MyProject.Forms.Form_projectManager.ToolBtn_counter.PerformClick()
+        Pump()
+        Return CType(MyProject.Forms.Form_counter.myFlowPanel.Controls(project), WorkingTime.CtrlCounter)
+    End Function
+
     ''' <summary>
     ''' Handles the next modal window once it opens: a timer hands it to act.
     ''' </summary>
