@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Installs what is missing, builds the program and its tests, and runs the tests under Xvfb with a
-# home folder of their own. The last line is "N passed, M failed".
+# home folder and a Mono registry of their own. The last line is "N passed, M failed".
 cd "$(dirname "$0")" || exit 1
 XVFB=1 . scripts/prepare.sh
 dotnet build tests/WorkingTime.Tests -v q -nologo || exit 1
@@ -11,6 +11,8 @@ xvfb=$!
 trap 'kill $xvfb 2>/dev/null' EXIT
 sleep 2
 export DISPLAY=:73 HOME=$(mktemp -d)
+export MONO_REGISTRY_PATH=$HOME/registry
+mkdir -p "$MONO_REGISTRY_PATH/LocalMachine/software/microsoft/windows/currentversion/run"
 mono "$runner" tests/WorkingTime.Tests/bin/Debug/net48/WorkingTime.Tests.dll -parallel none -noshadow 2>&1 | tee "$HOME/out.txt"
 
 summary=$(grep -Eo 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$HOME/out.txt" | tail -n 1)

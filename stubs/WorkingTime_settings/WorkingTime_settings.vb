@@ -16,7 +16,9 @@ Module WorkingTime_settings
                 Case "autoStart"
                     Using runKey As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
                         If CBool(parts(1)) Then
-                            runKey.SetValue("WorkingTime", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WorkingTime.exe"))
+                            ' The program starts this helper by a path ending in "\WorkingTime_settings.exe".
+                            Dim helper As String = Reflection.Assembly.GetEntryAssembly().Location.Replace("\"c, IO.Path.DirectorySeparatorChar)
+                            runKey.SetValue("WorkingTime", IO.Path.Combine(IO.Path.GetDirectoryName(helper), "WorkingTime.exe"))
                         Else
                             runKey.DeleteValue("WorkingTime", False)
                         End If

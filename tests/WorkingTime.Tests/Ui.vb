@@ -48,12 +48,16 @@ Module Ui
     End Sub
 
     ''' <summary>
-    ''' Closes every window, clears the counters, resets the settings and points the projects folder
-    ''' at a new temporary folder holding the given files (name, content), then starts the main window.
+    ''' Closes every window and drops the forms' default instances, clears the counters, resets the
+    ''' settings and points the projects folder at a new temporary folder holding the given files
+    ''' (name, content), then starts the main window.
     ''' </summary>
     Function StartProgram(ParamArray files() As String) As String
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
             f.Dispose()
+        Next
+        For Each defaultInstance As PropertyInfo In MyProject.Forms.GetType().GetProperties()
+            defaultInstance.SetValue(MyProject.Forms, Nothing)
         Next
         WorkingTime.Projects.projectsCounter.Clear()
         MySettings.Default.Reset()
@@ -95,12 +99,13 @@ Module Ui
     ''' Handles the next modal window once it opens: a timer hands it to act.
     ''' </summary>
     Sub OnNextDialog(ByVal act As Action(Of Form))
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               Dim newest As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-                               If Not newest.Modal Then Exit Sub
+                               Dim opened As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso Not before.Contains(f))
+                               If opened Is Nothing Then Exit Sub
                                t.Stop()
-                               act(newest)
+                               act(opened)
                            End Sub
         t.Start()
     End Sub
