@@ -46,6 +46,30 @@ Public Class SettingsTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SettingsStillAtTheirDefaults_AreKeptBySavingAndReloading()
+        Run(Sub()
+                StartProgram()
+                MySettings.Default.Save()
+                ' As at a first start: no settings file, every value at its default.
+                Dim userData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+                For Each userConfig As String In Directory.GetFiles(userData, "user.config", SearchOption.AllDirectories)
+                    If userConfig.Contains("WorkingTime.Tests") Then File.Delete(userConfig)
+                Next
+                Dim firstStart As New MySettings
+                firstStart.iCounterOpacity = 50
+                firstStart.Save()
+                Dim firstReport As New SettingsReport
+                firstReport.Save()
+
+                Dim restart As New MySettings
+                Assert.Equal(50, restart.iCounterOpacity)
+                Assert.Equal("http://localhost/", restart.myURL)
+                Assert.Equal(SystemColors.Window, restart.myBackgroundColor)
+                Assert.Equal({"-16246489@-16745027@-1@-16246489@Default"}, New SettingsReport().sProfilesColorsList.Cast(Of String))
+            End Sub)
+    End Sub
+
     <Theory>
     <InlineData("copy")>
     <InlineData("move")>
