@@ -352,9 +352,10 @@ Public Class Form_settings
     End Sub
 
     ''' <summary>
-    ''' Any change, including one made in code by Load or Default, enables Apply.
+    ''' Any change, including one made in code by Load or Default, enables Apply. Under Mono, picking
+    ''' a language raises SelectedIndexChanged but no TextChanged.
     ''' </summary>
-    Private Sub Btn_apply_Enabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles myTrackBarOpacity.ValueChanged, RadioBtn_currentUser.CheckedChanged, RadioBtn_allUser.CheckedChanged, ComboBox_lang.TextChanged, CheckBox_winAutoStart.CheckedChanged, CheckBox_hideCounterStartRecord.CheckedChanged
+    Private Sub Btn_apply_Enabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles myTrackBarOpacity.ValueChanged, RadioBtn_currentUser.CheckedChanged, RadioBtn_allUser.CheckedChanged, ComboBox_lang.TextChanged, ComboBox_lang.SelectedIndexChanged, CheckBox_winAutoStart.CheckedChanged, CheckBox_hideCounterStartRecord.CheckedChanged
         Btn_apply.Enabled = True
     End Sub
 

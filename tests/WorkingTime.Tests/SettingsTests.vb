@@ -47,6 +47,25 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub Language_ChoiceEnablesApplyAndAsksToRestart()
+        Run(Sub()
+                StartInUserFolder()
+                Dim question As Func(Of String) = Nothing
+                WithSettings(Sub(s)
+                                 s.ComboBox_lang.SelectedItem = "Français"
+                                 Assert.True(s.Btn_apply.Enabled)
+                                 question = AnswerNextMessage(DialogResult.No)
+                                 s.Btn_apply.PerformClick()
+                                 Assert.True(s.Btn_apply.Enabled)
+                                 s.Btn_cancel.PerformClick()
+                             End Sub)
+                Assert.Equal("WorkingTime " & Resources.msgNewSettings_1 & vbNewLine & Resources.msgNewSettings_2, question())
+                MySettings.Default.Reload()
+                Assert.Equal("fr-FR", MySettings.Default.userLang.Name)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SettingsStillAtTheirDefaults_AreKeptBySavingAndReloading()
         Run(Sub()
                 StartProgram()
