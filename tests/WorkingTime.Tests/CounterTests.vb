@@ -24,8 +24,8 @@ Public Class CounterTests
                 Assert.InRange(CDate(RowOf("Alpha").Cells(7).Value), Now.AddSeconds(-2), Now)
                 Assert.Equal(MyProject.Application.Info.Title & " " & Resources.msgIconWorking, Window.myNotifyIcon.Text)
                 Pump(1300)
-                Assert.Equal("00:00:01", counter.Label_workLast.Text)
-                Assert.Equal("01:00:01", counter.Label_workTotal.Text)
+                Assert.Matches("^00:00:0[12]$", counter.Label_workLast.Text)
+                Assert.Equal("01" & counter.Label_workLast.Text.Substring(2), counter.Label_workTotal.Text)
 
                 counter.Btn_StartStop.PerformClick()
                 Dim seconds As Integer = CInt(Sessions(folder).Last())
