@@ -28,7 +28,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub OpacityAndHideAtStart_PreviewedSavedAndKeptAfterARestart()
+    Public Sub OpacityAndHideAtStart_PreviewedSavedAndKept_DefaultThenCancelChangesNothing()
         Run(Sub()
                 StartInUserFolder()
                 WithSettings(Sub(s)
@@ -38,6 +38,13 @@ Public Class SettingsTests
                                  Assert.Equal("60%", s.Label_currentValue.Text)
                                  s.CheckBox_hideCounterStartRecord.Checked = True
                                  s.Btn_OK.PerformClick()
+                             End Sub)
+                WithSettings(Sub(s)
+                                 Assert.Equal(60, s.myTrackBarOpacity.Value)
+                                 s.Btn_default.PerformClick()
+                                 Assert.Equal(100, s.myTrackBarOpacity.Value)
+                                 Assert.False(s.CheckBox_hideCounterStartRecord.Checked)
+                                 s.Btn_cancel.PerformClick()
                              End Sub)
                 MySettings.Default.Reload()
                 Assert.Equal(60, MySettings.Default.iCounterOpacity)
