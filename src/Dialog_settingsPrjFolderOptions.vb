@@ -8,7 +8,7 @@ Public Class Dialog_settingsPrjFolderOptions
 
     Private Sub Dialog_settingsPrjFolderOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = My.Application.Info.Title
-        ' Closing the dialog in any other way than Move or Copy counts as Cancel.
+        ' Cancel, or closing the dialog in any other way than Move or Copy, leaves this value.
         Form_settings.dialogFolderResult = Result.Cancel
     End Sub
 
@@ -19,11 +19,6 @@ Public Class Dialog_settingsPrjFolderOptions
 
     Private Sub Btn_copy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_copy.Click
         Form_settings.dialogFolderResult = Result.Copy
-        Me.Close()
-    End Sub
-
-    Private Sub Btn_cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_cancel.Click
-        Form_settings.dialogFolderResult = Result.Cancel
         Me.Close()
     End Sub
 
