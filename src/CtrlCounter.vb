@@ -314,9 +314,10 @@ Public Class CtrlCounter
 
         'remove the project from project counter
         Dim i As Integer
-        For i = 0 To CInt(Projects.projectsCounter.Count - 2)
+        For i = 0 To CInt(Projects.projectsCounter.Count - 1)
             If Projects.projectsCounter(i).sName = Me.Name Then
                 Projects.projectsCounter.RemoveAt(i)
+                Exit For
             End If
         Next
 

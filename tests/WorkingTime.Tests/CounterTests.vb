@@ -108,6 +108,23 @@ Public Class CounterTests
     End Sub
 
     <Fact>
+    Public Sub CloseButton_TakesTheLastCounterOffTheList()
+        Run(Sub()
+                StartProgram("Alpha", Alpha, "Beta", "<noGroup>" & vbLf)
+                OpenCounter("Alpha")
+                ' A second counter as the PRO version adds it: only then does a close button show.
+                RowOf("Beta").Cells(0).Value = True
+                Dim beta As New WorkingTime.CtrlCounter With {.Name = "Beta"}
+                Window.myFlowPanel.Controls.Add(beta)
+                Pump()
+                beta.ToolBtnClose.PerformClick()
+                Pump()
+                Assert.Equal({"Alpha"}, WorkingTime.Projects.projectsCounter.Select(Function(c) c.sName))
+                Assert.Equal(False, RowOf("Beta").Cells(0).Value)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HideAtStart_HidesTheCounterWindowWhenASessionStarts()
         Run(Sub()
                 StartProgram("Alpha", Alpha)
