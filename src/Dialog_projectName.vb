@@ -61,14 +61,14 @@ Partial Public Class Dialog_projectName
 
         Select Case e.KeyChar
             ' The name becomes a file name, so these characters are rejected as they are typed.
-            Case "\"c, "/"c, ":"c, "*"c, "?"c, "<"c, ">"c, "|"c
+            Case "\"c, "/"c, ":"c, "*"c, "?"c, """"c, "<"c, ">"c, "|"c
                 e.KeyChar = ""
-                Dim myToolTip As ToolTip = New ToolTip
+                Static myToolTip As ToolTip = New ToolTip
                 myToolTip.Active = True
                 myToolTip.UseAnimation = True
                 myToolTip.UseFading = True
                 myToolTip.ToolTipTitle = My.Resources.Resources.sNoKeyToolTip_title
-                myToolTip.Show("\  /  :  *  ?  <  >  |", Me.TB_projectName, New Point(-7, -62), 3000)
+                myToolTip.Show("\  /  :  *  ?  ""  <  >  |", Me.TB_projectName, New Point(-7, -62), 3000)
         End Select
 
     End Sub
@@ -78,18 +78,20 @@ Partial Public Class Dialog_projectName
     End Sub
 
     ''' <summary>
-    ''' Fails on an empty name or a case-sensitive match with any file in the projects folder minus
-    ''' its last 5 characters, e.g. "Alpha.proj" gives "Alpha".
+    ''' Fails on an empty name, a name holding a character refused at typing (it may be pasted), or a
+    ''' match in any letter case with another file in the projects folder minus its last 5
+    ''' characters, e.g. "Alpha.proj" gives "Alpha"; the project being renamed does not count.
     ''' </summary>
     Private Function checkTextIsValid()
         Dim bOK As Boolean = True
         For Each monItem As String In My.Computer.FileSystem.GetFiles(My.Settings.sProjectsFolder)
             Dim nomFichierProj As String = My.Computer.FileSystem.GetName(monItem)
             nomFichierProj = nomFichierProj.Remove(nomFichierProj.Length - 5)
-            If Me.TB_projectName.Text = nomFichierProj Then
+            If Me.TB_projectName.Text.ToLower = nomFichierProj.ToLower And Not nomFichierProj = Me.projectToRename Then
                 bOK = False
             End If
         Next
+        If Me.TB_projectName.Text.IndexOfAny("\/:*?""<>|".ToCharArray) >= 0 Then bOK = False
 
         If Me.TB_projectName.Text = Nothing Then bOK = False
         Return bOK

@@ -72,12 +72,13 @@ Public Class ProjectManagerTests
                 Dim messages As New List(Of String)
                 OnNextDialog(Sub(f)
                                  Dim dialog As WorkingTime.Dialog_projectName = CType(f, WorkingTime.Dialog_projectName)
-                                 For Each typed As Char In "a*/\:?<>|"
+                                 For Each typed As Char In "a*/\:?""<>|"
                                      Dim key As New KeyPressEventArgs(typed)
                                      CallPrivate(dialog, "TB_projectName_KeyPress", dialog.TB_projectName, key)
                                      Assert.Equal(If(typed = "a"c, "a"c, ChrW(0)), key.KeyChar)
                                  Next
-                                 For Each name As String In {"", "Alpha"}
+                                 ' Also a name in another letter case, and one pasted with a forbidden character.
+                                 For Each name As String In {"", "Alpha", "alpha", "Al*pha"}
                                      dialog.TB_projectName.Text = name
                                      Dim message As Func(Of String) = AnswerNextMessage(DialogResult.OK)
                                      dialog.Btn_OK.PerformClick()
@@ -86,7 +87,7 @@ Public Class ProjectManagerTests
                                  dialog.Btn_cancel.PerformClick()
                              End Sub)
                 Manager.ToolBtn_newProject.PerformClick()
-                Assert.Equal({Resources.msgNewNameIsNothing, Resources.msgNewNameIsNotValid}, messages)
+                Assert.Equal({Resources.msgNewNameIsNothing, Resources.msgNewNameIsNotValid, Resources.msgNewNameIsNotValid, Resources.msgNewNameIsNotValid}, messages)
                 Assert.Equal({"Alpha.proj"}, Directory.GetFiles(folder).Select(Function(p) Path.GetFileName(p)))
             End Sub)
     End Sub
