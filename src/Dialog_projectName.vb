@@ -134,9 +134,10 @@ Partial Public Class Dialog_projectName
             Dim lastModifDate As Date = projectFileInfo.LastWriteTime
             Dim contenuEnregs() As String = System.IO.File.ReadAllLines(projectFileInfo.FullName)
 
+            ' A stored group that no profile offers any more leaves nothing selected and stays.
             If (Me.CmbBox_group.SelectedIndex = 0) Then
                 contenuEnregs(0) = noGroup_file
-            Else
+            ElseIf Me.CmbBox_group.SelectedIndex > 0 Then
                 contenuEnregs(0) = Me.CmbBox_group.SelectedItem
             End If
 
