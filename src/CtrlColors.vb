@@ -65,9 +65,9 @@ Public Class CtrlColors
         ' With no saved profiles this is arrColors(-1, 4), an empty array, so no rows are added.
         Dim arrColors(len - 1, 4) As profilesColors
         For k As Integer = 0 To len - 1
-            ' Each entry holds four ARGB integers and then the name, separated by "@". Slots 0 to
-            ' 3 keep only sColor and slot 4 keeps only sName.
-            Dim arr() As String = Split(My.SettingsReport.Default.sProfilesColorsList(k), "@")
+            ' Each entry holds four ARGB integers and then the name, separated by "@"; the name is
+            ' the rest, "@" included. Slots 0 to 3 keep only sColor and slot 4 keeps only sName.
+            Dim arr() As String = Split(My.SettingsReport.Default.sProfilesColorsList(k), "@", 5)
             arrColors(k, 0).sColor = Color.FromArgb(arr(0))
             arrColors(k, 1).sColor = Color.FromArgb(arr(1))
             arrColors(k, 2).sColor = Color.FromArgb(arr(2))
@@ -127,8 +127,8 @@ Public Class CtrlColors
         ' Only colour rows can be edited, so the index is even and divides exactly. Row 4 gives
         ' profile 2.
         Dim k As Integer = DgridView_colors.CurrentRow.Index / 2
-        Dim arr() As String = Split(My.SettingsReport.Default.sProfilesColorsList.Item(k), "@")
-        ' The rebuilt entry uses fields 0 to 4, so it expects exactly five fields.
+        ' At most five fields, so a name holding "@" stays whole in field 4.
+        Dim arr() As String = Split(My.SettingsReport.Default.sProfilesColorsList.Item(k), "@", 5)
         arr(arr.Length - 1) = DgridView_colors.CurrentRow.Cells(5).Value
         My.SettingsReport.Default.sProfilesColorsList.Item(k) = arr(0) & "@" & _
             arr(1) & "@" & arr(2) & "@" & arr(3) & "@" & arr(4)

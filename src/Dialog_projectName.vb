@@ -27,9 +27,9 @@ Partial Public Class Dialog_projectName
         'Add color profiles to group box
         Dim listAllProfiles As Collections.Specialized.StringCollection = My.SettingsReport.Default.sProfilesColorsList
         For c2 As Integer = 0 To listAllProfiles.Count - 1
-            ' Profile entries are '@'-separated and the last field is the group name, e.g.
-            ' "a@b@Blue" gives "Blue".
-            Dim prof As String() = Split(listAllProfiles.Item(c2), "@")
+            ' Profile entries are '@'-separated and the fifth field, the rest after the fourth '@',
+            ' is the group name, e.g. "a@b@c@d@Blue" gives "Blue".
+            Dim prof As String() = Split(listAllProfiles.Item(c2), "@", 5)
             Me.CmbBox_group.Items.Add(prof(prof.Length - 1))
         Next
         listAllProfiles = Nothing
