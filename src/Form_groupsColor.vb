@@ -102,6 +102,12 @@ Public Class Form_groupsColor
     Private Sub DigitTextBox_TextChanged(sender As TextBox, e As EventArgs) Handles TB_red.TextChanged, TB_green.TextChanged, TB_blue.TextChanged
         If Me.Visible = False Then Exit Sub ' Allow close form before event is triggered.
 
+        ' Pasted text skips the key filter: only its digits are kept, which re-enters this handler.
+        If sender.Text Like "*[!0-9]*" Then
+            sender.Text = System.Text.RegularExpressions.Regex.Replace(sender.Text, "[^0-9]", "")
+            Exit Sub
+        End If
+
         If sender.Text <> vbNullString Then
             If CInt(sender.Text) <= TrackBarRed.Maximum Then
                 Select Case sender.Name
@@ -347,10 +353,10 @@ Public Class Form_groupsColor
     End Sub
 
     ''' <summary>
-    ''' Delete removes a profile only while the profile list is showing.
+    ''' Delete removes a profile only while the profile list is showing and no name is being edited.
     ''' </summary>
     Private Sub DeleteProfileShortKey(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        If CtrlColor_profilesManager.Visible And e.KeyData = Keys.Delete Then
+        If CtrlColor_profilesManager.Visible And Not CtrlColor_profilesManager.DgridView_colors.IsCurrentCellInEditMode And e.KeyData = Keys.Delete Then
             Btn_deleteSave_Click(sender, e)
             e.SuppressKeyPress = True
         End If

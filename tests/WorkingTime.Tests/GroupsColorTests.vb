@@ -85,6 +85,9 @@ Public Class GroupsColorTests
                                     f.TB_red.Text = "300"
                                     Assert.Equal("255", f.TB_red.Text)
                                     Assert.Equal(255, f.TrackBarRed.Value)
+                                    ' Pasted text skips the key filter.
+                                    f.TB_green.Text = "2x5"
+                                    Assert.Equal("25", f.TB_green.Text)
                                     Assert.Equal(Color.FromArgb(255, 25, 39).ToArgb, f.PicB_colorBackground.BackColor.ToArgb)
 
                                     f.Btn_deleteSave.PerformClick()
