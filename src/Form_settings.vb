@@ -77,6 +77,7 @@ Public Class Form_settings
             CheckBox_winAutoStart.Checked = True
             currentCheckWinAutoStartState = CBool(CheckBox_winAutoStart.CheckState)
         End If
+        regKey_winAutoStart.Close()
 
 
         sProjectsFolder = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData.ToString
@@ -199,7 +200,8 @@ Public Class Form_settings
                 My.Settings.userLang = New System.Globalization.CultureInfo("en-US")
         End Select
 
-        ' The language is saved at once because the restart path turns off the final save.
+        ' The language is saved at once; the restart path saves the rest before it turns off the
+        ' final save.
         My.Settings.Save()
 
         'hide counter at start
@@ -335,7 +337,9 @@ Public Class Form_settings
                            MessageBoxIcon.Question) _
                            = Windows.Forms.DialogResult.Yes Then
 
-                ' This stops the save at the end of this method and on exit before the restart.
+                ' Everything set above is saved now; this stops the save at the end of this method
+                ' and on exit before the restart.
+                My.Settings.Save()
                 My.Application.SaveMySettingsOnExit = False
                 Me.Close()
                 Application.Restart()

@@ -73,6 +73,34 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub Language_RestartKeepsTheOtherChangesAndTheMovedFolder()
+        Run(Sub()
+                StartProgram("Alpha", "Default" & vbLf)
+                If Directory.Exists(UserFolder) Then Directory.Delete(UserFolder, True)
+                ' The test host has no entry assembly, so Application.Restart throws instead of restarting.
+                Assert.Null(Reflection.Assembly.GetEntryAssembly())
+                Dim restarted As Exception = Nothing
+                WithSettings(Sub(s)
+                                 s.ComboBox_lang.SelectedItem = "Français"
+                                 s.myTrackBarOpacity.Value = 60
+                                 s.RadioBtn_currentUser.Checked = True
+                                 OnNextDialog(Sub(d)
+                                                  AnswerNextMessage(DialogResult.Yes)
+                                                  CType(Member(d, "Btn_move"), Button).PerformClick()
+                                              End Sub)
+                                 restarted = Record.Exception(Sub() s.Btn_apply.PerformClick())
+                             End Sub)
+                MyProject.Application.SaveMySettingsOnExit = True
+                Assert.IsType(Of NotSupportedException)(restarted)
+                MySettings.Default.Reload()
+                Assert.Equal("fr-FR", MySettings.Default.userLang.Name)
+                Assert.Equal(60, MySettings.Default.iCounterOpacity)
+                Assert.Equal(UserFolder, MySettings.Default.sProjectsFolder)
+                Assert.True(File.Exists(UserFolder() & "Alpha.proj"))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SettingsStillAtTheirDefaults_AreKeptBySavingAndReloading()
         Run(Sub()
                 StartProgram()
