@@ -35,12 +35,14 @@ Public Class ProjectManagerTests
     Public Sub FirstStart_SetsAndCreatesThePerUserProjectsFolder()
         Run(Sub()
                 StartProgram()
+                Dim userData As String = MyProject.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
+                Dim expected As String = userData.Remove(userData.Length - MyProject.Application.Info.Version.ToString.Length) & "Projects\"
+                ' Other tests leave project files there; a first start finds no folder.
+                If Directory.Exists(expected) Then Directory.Delete(expected, True)
                 Manager.Dispose()
                 MySettings.Default.sProjectsFolder = ""
                 Manager.Show()
                 Pump()
-                Dim userData As String = MyProject.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
-                Dim expected As String = userData.Remove(userData.Length - MyProject.Application.Info.Version.ToString.Length) & "Projects\"
                 Assert.Equal(expected, MySettings.Default.sProjectsFolder)
                 Assert.True(Directory.Exists(expected))
                 Assert.Equal(0, Grid.Rows.Count)
