@@ -103,8 +103,9 @@ Public Class Form_groupsColor
         If Me.Visible = False Then Exit Sub ' Allow close form before event is triggered.
 
         ' Pasted text skips the key filter: only its digits are kept, which re-enters this handler.
-        If sender.Text Like "*[!0-9]*" Then
-            sender.Text = System.Text.RegularExpressions.Regex.Replace(sender.Text, "[^0-9]", "")
+        Dim digits As String = System.Text.RegularExpressions.Regex.Replace(sender.Text, "[^0-9]", "")
+        If digits <> sender.Text Then
+            sender.Text = digits
             Exit Sub
         End If
 
