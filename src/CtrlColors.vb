@@ -39,7 +39,7 @@ Public Class CtrlColors
         DgridView_colors.ClearSelection()
     End Sub
 
-    Private Sub myDataViewColors_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) _
+    Private Sub DgridView_colors_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) _
         Handles DgridView_colors.CellClick
         RaiseEvent DgridViewCellClick(sender, e)
         ' Only colour rows have a style set on cell 1, so clicking a spacer row leaves the check

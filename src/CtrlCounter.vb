@@ -283,7 +283,7 @@ Public Class CtrlCounter
         msgPanel.Controls.Add(msgBtnCancel)
     End Sub
 
-    Private Sub Btn_StartStop_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Btn_StartStop.MouseDown
+    Private Sub Btn_StartStop_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Btn_StartStop.MouseDown
         If counterInProgress = True And e.Button = MouseButtons.Right Then
             Me.Controls.Add(msgPanel)
             msgPanel.BringToFront()

@@ -459,7 +459,7 @@ Public Class Form_groupsColor
     ''' <summary>
     ''' Only Back and Delete record a step; typed digits do not.
     ''' </summary>
-    Private Sub SaveHistory_TextBox_PreviewKeyDown(sender As Object, e As KeyEventArgs) Handles TB_red.KeyUp, TB_green.KeyUp, TB_blue.KeyUp
+    Private Sub SaveHistory_TextBox_KeyUp(sender As Object, e As KeyEventArgs) Handles TB_red.KeyUp, TB_green.KeyUp, TB_blue.KeyUp
         If e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Then
             SaveHistory()
         End If

@@ -48,7 +48,7 @@ Public Class CounterTests
                 counter.Btn_StartStop.PerformClick()
                 Pump(1100)
                 For Each choice As String In {"msgBtnCancel", "msgBtnReset"}
-                    CallPrivate(counter, "Btn_StartStop_MouseClick", counter.Btn_StartStop, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                    CallPrivate(counter, "Btn_StartStop_MouseDown", counter.Btn_StartStop, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                     Pump()
                     Assert.True(counter.Controls.Contains(panel))
                     CType(Member(counter, choice), Button).PerformClick()

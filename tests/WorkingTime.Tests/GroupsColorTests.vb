@@ -19,7 +19,7 @@ Public Class GroupsColorTests
     Private Shared Sub ClickProfile(ByVal form As WorkingTime.Form_groupsColor, ByVal k As Integer)
         Dim grid As DataGridView = form.CtrlColor_profilesManager.DgridView_colors
         grid.CurrentCell = grid.Rows(2 * k).Cells(5)
-        CallPrivate(form.CtrlColor_profilesManager, "myDataViewColors_CellClick", grid, New DataGridViewCellEventArgs(5, 2 * k))
+        CallPrivate(form.CtrlColor_profilesManager, "DgridView_colors_CellClick", grid, New DataGridViewCellEventArgs(5, 2 * k))
     End Sub
 
     Private Shared Function Profiles() As String()
