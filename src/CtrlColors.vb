@@ -72,7 +72,7 @@ Public Class CtrlColors
             arrColors(k, 1).sColor = Color.FromArgb(arr(1))
             arrColors(k, 2).sColor = Color.FromArgb(arr(2))
             arrColors(k, 3).sColor = Color.FromArgb(arr(3))
-            arrColors(k, 4).sName = arr(4).ToString
+            arrColors(k, 4).sName = arr(4)
         Next
 
         With DgridView_colors.Columns

@@ -26,15 +26,15 @@ Public Class CtrlCounter
             Else
                 ' The total shown is the stored total plus the live session. For example, 3600 s
                 ' stored and 125 s running give "01:02:05".
-                Label_workTotal.Text = CStr(LabelTimeStringFormat(tsOldTotalTime.TotalSeconds + nbrSecWork))
+                Label_workTotal.Text = LabelTimeStringFormat(tsOldTotalTime.TotalSeconds + nbrSecWork)
             End If
             'Write in lastTime the new time
-            Label_workLast.Text = CStr(LabelTimeStringFormat(nbrSecWork))
+            Label_workLast.Text = LabelTimeStringFormat(nbrSecWork)
         End If
     End Sub
 
     'This function does an arithmetic operation who allows to display in the form '00:00:00'
-    Friend Shared Function LabelTimeStringFormat(ByVal SECONDES As Double)
+    Friend Shared Function LabelTimeStringFormat(ByVal SECONDES As Double) As String
         Dim hours As Double
         Dim minutes As Double
 
@@ -78,7 +78,7 @@ Public Class CtrlCounter
         Me.BackColor = SystemColors.Window
 
         ' Children stay hidden until the first Paint shows them again.
-        For i As Integer = 0 To CInt(Me.Controls.Count - 1)
+        For i As Integer = 0 To Me.Controls.Count - 1
             Me.Controls(i).Visible = False
         Next
     End Sub
@@ -87,7 +87,7 @@ Public Class CtrlCounter
     Private Sub Ctrl_counter_Paint(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Paint
         ' This runs on every repaint, so the children are set visible each time the control
         ' paints.
-        For i As Integer = 0 To CInt(Me.Controls.Count - 1)
+        For i As Integer = 0 To Me.Controls.Count - 1
             Me.Controls(i).Visible = True
         Next
     End Sub
@@ -123,7 +123,7 @@ Public Class CtrlCounter
                 Dim j As Integer
                 ' This must run before the timer starts and before the file time is set, as both
                 ' read sPathFile and tsOldTotalTime. If no file matches, the previous values stay.
-                For j = 0 To CInt(Projects.projectsFile.Length - 1)
+                For j = 0 To Projects.projectsFile.Length - 1
                     If Projects.projectsFile(j).sName = Me.Name Then
                         sPathFile = Projects.projectsFile(j).sFullName
                    
@@ -143,7 +143,7 @@ Public Class CtrlCounter
                 fileTemp.LastWriteTime = dWorkStartTime
 
                 Dim k As Integer
-                For k = 0 To CInt(Form_projectManager.DgridView_projects.RowCount - 1)
+                For k = 0 To Form_projectManager.DgridView_projects.RowCount - 1
                     If Form_projectManager.DgridView_projects.Item(4, k).Value = Projects.projectsCounter(pos).sName Then
                         Form_projectManager.DgridView_projects.Item(7, k).Value = dWorkStartTime
                     End If
@@ -201,7 +201,7 @@ Public Class CtrlCounter
                 Projects.updateTimesOneProject(Projects.projectsCounter(pos).sName)
 
                 Dim j As Integer
-                For j = 0 To CInt(Projects.projectsCounter.Count - 1)
+                For j = 0 To Projects.projectsCounter.Count - 1
                     ' A stopped counter holds a zero date, whose OA date is 0, so the start icon
                     ' stays while any other counter still runs. With an empty list the icons are
                     ' left as they are.
@@ -314,7 +314,7 @@ Public Class CtrlCounter
 
         'remove the project from project counter
         Dim i As Integer
-        For i = 0 To CInt(Projects.projectsCounter.Count - 1)
+        For i = 0 To Projects.projectsCounter.Count - 1
             If Projects.projectsCounter(i).sName = Me.Name Then
                 Projects.projectsCounter.RemoveAt(i)
                 Exit For

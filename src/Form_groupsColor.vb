@@ -191,9 +191,9 @@ Public Class Form_groupsColor
     Private Sub UpdateColorsControlsWithProfileSelection(INDEX As Integer)
         With CtrlColor_profilesManager.DgridView_colors.Rows(INDEX)
             'initialise les controls avec les couleurs du profil en cours
-            r = CInt(.Cells(1).Style.BackColor.R.ToString)
-            g = CInt(.Cells(1).Style.BackColor.G.ToString)
-            b = CInt(.Cells(1).Style.BackColor.B.ToString)
+            r = .Cells(1).Style.BackColor.R
+            g = .Cells(1).Style.BackColor.G
+            b = .Cells(1).Style.BackColor.B
             TrackBarRed.Value = r
             TrackBarGreen.Value = g
             TrackBarBlue.Value = b
