@@ -46,9 +46,7 @@ Public Class CtrlCounter
         minutes = ts.Minutes
         Dim seconds As Double = ts.Seconds
 
-        Dim finalString As String = String.Format("{0}:{1}:{2}", hours.ToString("00"), minutes.ToString("00"), seconds.ToString("00"))
-
-        Return finalString
+        Return String.Format("{0}:{1}:{2}", hours.ToString("00"), minutes.ToString("00"), seconds.ToString("00"))
     End Function
 
     'Saves the running time (timerCounter) in tempo file as new value (difference from previous onw and total time)
@@ -136,11 +134,8 @@ Public Class CtrlCounter
 
                 myTimer.Start()
 
-                Dim fileTemp As System.IO.FileInfo
                 ' Setting LastWriteTime needs the file to exist at sPathFile.
-                fileTemp = My.Computer.FileSystem.GetFileInfo(sPathFile)
-                'changes the 'last write time'
-                fileTemp.LastWriteTime = dWorkStartTime
+                My.Computer.FileSystem.GetFileInfo(sPathFile).LastWriteTime = dWorkStartTime
 
                 Dim k As Integer
                 For k = 0 To Form_projectManager.DgridView_projects.RowCount - 1

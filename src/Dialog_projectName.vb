@@ -32,13 +32,11 @@ Partial Public Class Dialog_projectName
             Dim prof As String() = Split(listAllProfiles.Item(c2), "@", 5)
             Me.CmbBox_group.Items.Add(prof(prof.Length - 1))
         Next
-        listAllProfiles = Nothing
 
         ' A String equal to Nothing also matches "", so an empty projectToRename means a new
         ' project.
         If Me.projectToRename = Nothing = False Then
-            Dim s As String = My.Settings.sProjectsFolder + projectToRename + ".proj"
-            Dim monStreamR As New System.IO.StreamReader(s)
+            Dim monStreamR As New System.IO.StreamReader(My.Settings.sProjectsFolder + projectToRename + ".proj")
             ' The first line of a project file holds its group name or the noGroup marker.
             Dim groupFromFile As String = monStreamR.ReadLine()
             monStreamR.Close()

@@ -472,11 +472,10 @@ Public Class Form_groupsColor
     ''' on the clamps in each handler.
     ''' </summary>
     Private Sub SaveHistory_Form_color_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        Dim IsPressed As Boolean = True
-        If IsPressed = (e.KeyData = (Keys.Z Or Keys.Control)) Then
+        If e.KeyData = (Keys.Z Or Keys.Control) Then
             Btn_preview_Click()
             e.SuppressKeyPress = True
-        ElseIf IsPressed = (e.KeyData = (Keys.Z Or Keys.Shift Or Keys.Control)) Then
+        ElseIf e.KeyData = (Keys.Z Or Keys.Shift Or Keys.Control) Then
             Btn_next_Click()
             e.SuppressKeyPress = True
         End If

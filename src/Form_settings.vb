@@ -153,9 +153,7 @@ Public Class Form_settings
     Private Sub Btn_default_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_default.Click
 
         'Langue
-        Dim strlang As String
-        strlang = My.Computer.Info.InstalledUICulture.TwoLetterISOLanguageName
-        Select Case strlang
+        Select Case My.Computer.Info.InstalledUICulture.TwoLetterISOLanguageName
             Case "fr"
                 ComboBox_lang.Text = "Français"
             Case Else
