@@ -317,12 +317,12 @@ Public Class CtrlCounter
         Next
 
         'update the DataGdridView in the project manager
-        For Each liste As DataGridViewRow In Form_projectManager.DgridView_projects.Rows
-            If liste.Cells(4).Value = Me.Name Then
-                liste.Cells(0).Value = False    'uncheck box and start time
-                liste.Cells(3).Value = My.Resources.img_stopBg
-                If liste.Selected Then
-                    liste.Selected = False
+        For Each projectRow As DataGridViewRow In Form_projectManager.DgridView_projects.Rows
+            If projectRow.Cells(4).Value = Me.Name Then
+                projectRow.Cells(0).Value = False    'uncheck box and start time
+                projectRow.Cells(3).Value = My.Resources.img_stopBg
+                If projectRow.Selected Then
+                    projectRow.Selected = False
                 End If
             End If
         Next

@@ -187,14 +187,14 @@ Public Class Form_counter
     End Sub
 
     Private Sub ToolMenuItem_allStartStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolMenuItem_allStart.Click, ToolMenuItem_allStop.Click
-        Dim shpControl As Control
+        Dim counterControl As Control
         Dim myButton As Button
 
         For c As Integer = 0 To myFlowPanel.Controls.Count - 1
-            shpControl = myFlowPanel.Controls(c)
-            For controlCounter As Integer = 0 To shpControl.Controls.Count - 1
-                If TypeOf (shpControl.Controls(controlCounter)) Is Button Then
-                    myButton = TryCast(shpControl.Controls(controlCounter), Button)
+            counterControl = myFlowPanel.Controls(c)
+            For controlCounter As Integer = 0 To counterControl.Controls.Count - 1
+                If TypeOf (counterControl.Controls(controlCounter)) Is Button Then
+                    myButton = TryCast(counterControl.Controls(controlCounter), Button)
                     If Me.Visible = False Then
                         Me.Visible = True
                     End If

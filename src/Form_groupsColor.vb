@@ -48,27 +48,26 @@ Public Class Form_groupsColor
     End Sub
 
     Private Sub TemplateWebPage_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        Dim TB_largeurHeightLabel, TB_locationXPicBox, TB_largeurPicBox, TB_locationXPage, TB_hauteurPicBox As Integer
+        Dim labelWidth, labelLocationX, headerHeight, pageHeight As Integer
 
         ' VB "/" divides as Double, and the result is rounded on assignment to Integer. At 440 x
         ' 410 the labels are 270 wide at x 85. The header is 59 high (410 / 7), the page 205, the
         ' comment 51 and the footer 17.
         With template_background_Panel
             'Calcul du dimensionnement
-            TB_largeurHeightLabel = (.Size.Width / 2) + 50
-            TB_locationXPicBox = (.Size.Width - TB_largeurHeightLabel) / 2
-            TB_largeurPicBox = (.Size.Height / 7)
-            TB_locationXPage = TB_locationXPicBox
+            labelWidth = (.Size.Width / 2) + 50
+            labelLocationX = (.Size.Width - labelWidth) / 2
+            headerHeight = (.Size.Height / 7)
 
             'Adaptation de la largeur et de la hauteur du Label Header & footer(le même car commun + effet miroir)
-            template_header_Label.Size = New Size(TB_largeurHeightLabel, TB_largeurPicBox)
-            template_header_Label.Location = New Point(TB_locationXPage, template_header_Label.Location.Y)
+            template_header_Label.Size = New Size(labelWidth, headerHeight)
+            template_header_Label.Location = New Point(labelLocationX, template_header_Label.Location.Y)
 
-            TB_hauteurPicBox = (.Size.Height / 2)
-            template_pageBg_Panel.Size = New Size(TB_largeurHeightLabel, TB_hauteurPicBox)
+            pageHeight = (.Size.Height / 2)
+            template_pageBg_Panel.Size = New Size(labelWidth, pageHeight)
 
             'Adaptation du page Panel, à supposer ici le background des textes
-            template_pageBg_Panel.Location = New Point(TB_locationXPage, template_header_Label.Location.Y + template_header_Label.Height + 5)
+            template_pageBg_Panel.Location = New Point(labelLocationX, template_header_Label.Location.Y + template_header_Label.Height + 5)
 
             'Mise à jour du texte à suivre qui prend toute la largeur du page Panel diminuer de sa marge Haute, et dont la hauteur est 1/2 du page Panel
             template_pageText_Label.Size = New Size(template_pageBg_Panel.Size.Width - template_pageText_Label.Location.X, template_pageBg_Panel.Size.Height / 2)

@@ -181,7 +181,7 @@ Public Class Form_settings
         Dim sOldProjectsFolder As String
 
         'Save lang
-        Dim cultureInfoF As CultureInfo = My.Settings.userLang
+        Dim oldUserLang As CultureInfo = My.Settings.userLang
 
         ' The first two letters pick the culture, e.g. "Français" gives "fr"; "English" falls to
         ' en-US.
@@ -210,15 +210,15 @@ Public Class Form_settings
         sOldProjectsFolder = My.Settings.sProjectsFolder
 
         Try
-            Dim re As CultureInfo = CultureInfo.InvariantCulture.Clone
-            re.NumberFormat.NumberDecimalSeparator = "."
+            Dim dotDecimalCulture As CultureInfo = CultureInfo.InvariantCulture.Clone
+            dotDecimalCulture.NumberFormat.NumberDecimalSeparator = "."
 
             Dim myOSVersion As String
             ' The first three characters of the version are parsed with "." as the separator so
             ' that a comma locale such as French still parses them, e.g. "6.1.7601" becomes 6.1,
             ' which is above 5.1 and so requests elevation.
             myOSVersion = My.Computer.Info.OSVersion.Substring(0, 3)
-            myOSVersion = Convert.ToDouble(myOSVersion, re)
+            myOSVersion = Convert.ToDouble(myOSVersion, dotDecimalCulture)
 
             ' The elevated helper is started only when there is an argument to pass to it.
             If Not (cmdSettingsArguments() = Nothing) Then
@@ -294,10 +294,10 @@ Public Class Form_settings
                                                             FileIO.UIOption.AllDialogs, _
                                                             FileIO.UICancelOption.DoNothing)
 
-                            Dim tConvertTempFileToInfo2 As FileInfo
-                            tConvertTempFileToInfo2 = My.Computer.FileSystem.GetFileInfo(sProjectsFolderTempo & fileProjects.Name)
-                            tConvertTempFileToInfo2.CreationTime = fileCreationTime
-                            tConvertTempFileToInfo2.LastWriteTime = fileLastWriteTime
+                            Dim copiedFile As FileInfo
+                            copiedFile = My.Computer.FileSystem.GetFileInfo(sProjectsFolderTempo & fileProjects.Name)
+                            copiedFile.CreationTime = fileCreationTime
+                            copiedFile.LastWriteTime = fileLastWriteTime
 
                         End If
 
@@ -327,7 +327,7 @@ Public Class Form_settings
 
 
         ' When the language changed and the user declines the restart, Apply stays enabled.
-        If Not My.Settings.userLang.ToString = cultureInfoF.ToString Then
+        If Not My.Settings.userLang.ToString = oldUserLang.ToString Then
             If MessageBox.Show(My.Application.Info.Title & " " & My.Resources.msgNewSettings_1 & _
                            vbNewLine & My.Resources.msgNewSettings_2, _
                            My.Application.Info.Title, _
