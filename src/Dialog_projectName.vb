@@ -8,7 +8,7 @@ Partial Public Class Dialog_projectName
     ''' Written as the first line of a project file when no group is chosen, so the file stays
     ''' independent of the UI language.
     ''' </summary>
-    Private Const noGroup_file = "<noGroup>"
+    Friend Const noGroup_file As String = "<noGroup>"
     Private noGroup_lang As String
 
     Private Sub Form_projectName_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -35,7 +35,7 @@ Partial Public Class Dialog_projectName
 
         ' A String equal to Nothing also matches "", so an empty projectToRename means a new
         ' project.
-        If Me.projectToRename = Nothing = False Then
+        If Not Me.projectToRename = Nothing Then
             Dim monStreamR As New System.IO.StreamReader(My.Settings.sProjectsFolder + projectToRename + ".proj")
             ' The first line of a project file holds its group name or the noGroup marker.
             Dim groupFromFile As String = monStreamR.ReadLine()
@@ -80,7 +80,7 @@ Partial Public Class Dialog_projectName
     ''' match in any letter case with another file in the projects folder minus its last 5
     ''' characters, e.g. "Alpha.proj" gives "Alpha"; the project being renamed does not count.
     ''' </summary>
-    Private Function checkTextIsValid()
+    Private Function checkTextIsValid() As Boolean
         Dim bOK As Boolean = True
         For Each monItem As String In My.Computer.FileSystem.GetFiles(My.Settings.sProjectsFolder)
             Dim nomFichierProj As String = My.Computer.FileSystem.GetName(monItem)

@@ -74,7 +74,7 @@ Module Projects
                 myRow.Cells(3).Value = counter.image
             End If
         Next
-        If lines(0) = "<noGroup>" Then myRow.Cells(1).Value = "" Else myRow.Cells(1).Value = lines(0)
+        If lines(0) = Dialog_projectName.noGroup_file Then myRow.Cells(1).Value = "" Else myRow.Cells(1).Value = lines(0)
         myRow.Cells(2).Value = lines.Length - 1
         myRow.Cells(4).Value = projectsFile(index).sName
         myRow.Cells(5).Value = CtrlCounter.LabelTimeStringFormat(lastSession)
